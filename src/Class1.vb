@@ -78,7 +78,7 @@ Public Class HoverMode
     	
     	If Player.Character.isInVehicle Then
     	
-	    Dim PlayerCar As String = Ini.GetValueString("BTTF2", "SETTINGS", "comet")
+	    Dim PlayerCar As String = Ini.GetValueString("BTTF2", "MODELS", "comet")
 	    Dim NewCar As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
     	
     		If (Player.Character.CurrentVehicle.Model = PlayerCar) And (e.Key = Keys.Oemcomma) Then
