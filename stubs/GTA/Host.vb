@@ -24,17 +24,18 @@ Public Module Host
         Start(If(args.Length > 0, args(0), Nothing))
         Dim line = Console.ReadLine()
         Do While line IsNot Nothing
+            line = line.Trim()
             Dim key As Keys
-            If [Enum].TryParse(line.Trim(), True, key) Then
+            If [Enum].TryParse(line, True, key) Then
                 Press(key)
                 Dim car = ThePlayer.Character.CurrentVehicle
                 If car Is Nothing Then
-                    Console.WriteLine(line.Trim() & ": on foot")
+                    Console.WriteLine(line & ": on foot")
                 Else
-                    Console.WriteLine(line.Trim() & ": in " & car.Model.Name & ", speed " & car.Speed & ", engine " & If(car.EngineRunning, "running", "off"))
+                    Console.WriteLine(line & ": in " & car.Model.Name & ", speed " & car.Speed & ", engine " & If(car.EngineRunning, "running", "off"))
                 End If
             Else
-                Console.WriteLine(line.Trim() & " is no key's name, skipped")
+                Console.WriteLine(line & " is no key's name, skipped")
             End If
             line = Console.ReadLine()
         Loop
