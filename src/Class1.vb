@@ -178,15 +178,16 @@ Public Class HoverBoost
 				Return
 				End If
 				
-				' boosting is set before the first pause and cleared only after the last one, so a
-				' second Shift press during the ramp returns here instead of starting another
-				' ramp.
+				' boosting is set before the first pause and cleared after the last one, or once the
+				' car is gone, so a second Shift press during the ramp returns here instead of
+				' starting another ramp.
 				If boosting Then
 	           		    Return
 	           	End If
 	           		
 	           	If Not boosting Then
 	           		boosting = True
+    	            Try
     	            ' Speeds is an Integer, so the starting speed loses its fraction before any
     	            ' step is added; a reading of 20.6 starts the ramp from 21.
     	            Dim Speeds As Integer = Player.Character.CurrentVehicle.Speed
@@ -248,7 +249,7 @@ Public Class HoverBoost
     				Wait(50)
     				Player.Character.CurrentVehicle.Speed = Speeds + 14.8
     				Wait(50)
-    				Player.Character.CurrentVehicle.Speed = Speeds + 14
+    				Player.Character.CurrentVehicle.Speed = Speeds + 15
     				Wait(50)
     				Player.Character.CurrentVehicle.Speed = Speeds + 15.2
     				Wait(50)
@@ -384,7 +385,7 @@ Public Class HoverBoost
     				Player.Character.CurrentVehicle.Speed = Speeds + 24.8
     				Wait(50)
     				Wait(50)
-    				Player.Character.CurrentVehicle.Speed = Speeds + 24
+    				Player.Character.CurrentVehicle.Speed = Speeds + 25
     				Wait(50)
     				Wait(50)
     				Player.Character.CurrentVehicle.Speed = Speeds + 25.6
@@ -450,6 +451,10 @@ Public Class HoverBoost
     				Player.Character.CurrentVehicle.Speed = Speeds + 34
     				Wait(50)
     				Wait(50)
+    	            Catch ex As NullReferenceException
+    	            	' CurrentVehicle is Nothing once the player has left or lost the car, and the
+    	            	' ramp ends there.
+    	            End Try
     			    boosting = False
     			    End If
     		    End If

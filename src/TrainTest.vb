@@ -17,7 +17,7 @@ Public Class TrainTest
     ''' <summary>
     ''' Runs for every key event the script receives, not only F4. The settings file is opened and
     ''' the model value read before the key is checked. Once the F4 branch starts, the handler does
-    ''' not return until the whole ramp has run.
+    ''' not return until the whole ramp has run or the player has left the car.
     ''' </summary>
     Private Sub TrainTest_KeyDown(ByVal sender As Object, ByVal e As GTA.KeyEventArgs) Handles MyBase.KeyDown
         ' Reopened on each key event. A change to the ini file is read at the next key press,
@@ -43,6 +43,7 @@ Public Class TrainTest
                 If model2 Is Nothing Then
                     Return
                 End If
+                Try
                 ' The engine is forced off before the sound and the message, so it is already off
                 ' when the ready cue reaches the player.
                 Player.Character.CurrentVehicle.EngineRunning = False
@@ -79,7 +80,7 @@ Public Class TrainTest
                 Player.Character.CurrentVehicle.EngineRunning = False
                 ' First speed write, made straight after the 3000 ms of pauses. From here each
                 ' step re-reads CurrentVehicle, so every write goes to whatever vehicle the player
-                ' occupies at that moment. The ramp assumes the player stays seated for all of it.
+                ' occupies at that moment. Once the player has left the car, the ramp ends.
                 Player.Character.CurrentVehicle.Speed = 1.0
                 ' Each step switches the engine off before and after its Speed write and again
                 ' after its pauses. Because this is reapplied at every step instead of once,
@@ -997,6 +998,10 @@ Public Class TrainTest
                 ' engine off or the speed at 32.8 after that.
                 Player.Character.CurrentVehicle.EngineRunning = False
                 Player.Character.CurrentVehicle.EngineRunning = False
+                Catch ex As NullReferenceException
+                    ' CurrentVehicle is Nothing once the player has left or lost the car, and the
+                    ' ramp ends there.
+                End Try
             End If
         End If
     End Sub

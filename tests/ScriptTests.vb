@@ -35,6 +35,15 @@ Public Class ScriptTests
         End Get
     End Property
 
+    ' The player leaves the car half a second into the ramp that the key starts; the ramp must
+    ' end without an error.
+    Private Shared Sub LeaveTheCarDuring(key As Keys)
+        Dim ramp = Threading.Tasks.Task.Run(Sub() Host.Press(key))
+        Threading.Thread.Sleep(500)
+        Host.ThePlayer.Character.CurrentVehicle = Nothing
+        ramp.Wait()
+    End Sub
+
     <Fact>
     Public Sub PlutoniumReloadPlaysInBttf1Car()
         Host.Start("supergt")
@@ -121,6 +130,10 @@ Public Class ScriptTests
         Host.Press(Keys.LShiftKey)
         Assert.True(Played(wav))
         Assert.Equal(44.0F, Car.Speed)
+        LeaveTheCarDuring(Keys.LShiftKey)
+        Host.ThePlayer.Character.WarpIntoVehicle(World.CreateVehicle("maverick", New Vector3), VehicleSeat.Driver)
+        Host.Press(Keys.LShiftKey)
+        Assert.Equal(34.0F, Car.Speed)
     End Sub
 
     <Fact>
@@ -137,6 +150,7 @@ Public Class ScriptTests
         Assert.True(Played(wav))
         Assert.Equal(32.8F, Car.Speed)
         Assert.False(Car.EngineRunning)
+        LeaveTheCarDuring(Keys.F4)
     End Sub
 
     <Fact>
