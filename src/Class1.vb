@@ -164,7 +164,7 @@ Public Class HoverBoost
 	Dim Ini As SettingsFile
 	Dim boosting As Boolean
     
-    Private Sub SpawnHoverDelorean(sender As Object, e As GTA.KeyEventArgs) Handles MyBase.KeyDown
+    Private Sub BoostHoverCar(sender As Object, e As GTA.KeyEventArgs) Handles MyBase.KeyDown
     	
     	Ini = SettingsFile.Open(Game.InstallFolder & "\scripts\TestScriptVB.ini")
 	    Dim NewCar As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
