@@ -14,11 +14,10 @@ Public Class PlutoniumReloadSound
     	' The file is reopened on every key press, so edits to it are picked up without reloading
     	' the script.
     	Ini = SettingsFile.Open(Game.InstallFolder & "\scripts\TestScriptVB.ini")
-	    ' The last argument is the model name used when the file has no entry.
-	    Dim Delorean As String = Ini.GetValueString("BTTF1", "MODELS", "supergt")
     	
     	' VB's And evaluates both sides, so isInVehicle is read even when another key was pressed.
     	If (e.Key = Keys.Next) And (Player.Character.isInVehicle) Then 
+    		' The last argument is the model name used when the file has no entry.
     		Dim PlayerCar As String = Ini.GetValueString("BTTF1", "MODELS", "supergt")
     		If Player.Character.CurrentVehicle.Model = PlayerCar Then
     			My.Computer.Audio.Play(Game.InstallFolder & "\scripts\sound\preload.wav")
@@ -46,13 +45,8 @@ Public Class MrFusionReloadSound
 	    Dim Infernus As String = Ini.GetValueString("BTTF3", "MODELS", "infernus")
     	Dim Turi As String = Ini.GetValueString("BTTF3RR", "MODELS", "turismo")
     	
-    		Dim PlayerCar As String = Ini.GetValueString("BTTF2", "MODELS", "comet")
-    		Dim PlayerC As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
-    		Dim PlayerI As String = Ini.GetValueString("BTTF3", "MODELS", "infernus")
-    		Dim PlayerT As String = Ini.GetValueString("BTTF3RR", "MODELS", "turismo")
-    		
     		' Or also evaluates all four comparisons; any one match plays the reload sound.
-    		If Player.Character.CurrentVehicle.Model = PlayerCar Or Player.Character.CurrentVehicle.Model = PlayerC Or Player.Character.CurrentVehicle.Model = PlayerI Or Player.Character.CurrentVehicle.Model = PlayerT Then
+    		If Player.Character.CurrentVehicle.Model = Comet Or Player.Character.CurrentVehicle.Model = MVH Or Player.Character.CurrentVehicle.Model = Infernus Or Player.Character.CurrentVehicle.Model = Turi Then
     			My.Computer.Audio.Play(Game.InstallFolder & "\scripts\sound\mrfreload.wav")
             End If 
         End If
@@ -72,9 +66,6 @@ Public Class HoverMode
     Private Sub HoverOnMode(sender As Object, e As GTA.KeyEventArgs) Handles MyBase.KeyDown
     
     	Ini = SettingsFile.Open(Game.InstallFolder & "\scripts\TestScriptVB.ini")
-
-	    Dim Comet As String = Ini.GetValueString("BTTF2", "MODELS", "comet")
-	    Dim MVH As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
     	
     	If Player.Character.isInVehicle Then
     	
@@ -136,7 +127,6 @@ Public Class HoverMode
     		' The key comes from the file, with the Up arrow as the fallback when no key is set
     		' there.
     		Dim HoverKey As Keys = Ini.GetValueKey("HoverUp", "SETTINGS", Keys.Up)
-    		NewCar = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
     	
 	           If (e.Key = HoverKey) And (Player.Character.CurrentVehicle.Model = NewCar) Then
     	
@@ -167,7 +157,6 @@ Public Class HoverBoost
     Private Sub BoostHoverCar(sender As Object, e As GTA.KeyEventArgs) Handles MyBase.KeyDown
     	
     	Ini = SettingsFile.Open(Game.InstallFolder & "\scripts\TestScriptVB.ini")
-	    Dim NewCar As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")
     	
     	If (e.Key = Keys.LShiftKey) And (Player.Character.isInVehicle) Then 
     		Dim PlayerCar As String = Ini.GetValueString("BTTF2H", "MODELS", "maverick")

@@ -15,17 +15,14 @@ Public Class TrainTest
     ''' </summary>
     Private off As Boolean
     ''' <summary>
-    ''' Runs for every key event the script receives, not only F4. The settings file is opened and
-    ''' the model value read before the key is checked. Once the F4 branch starts, the handler does
+    ''' Runs for every key event the script receives, not only F4. The settings file is opened
+    ''' before the key is checked. Once the F4 branch starts, the handler does
     ''' not return until the whole ramp has run or the player has left the car.
     ''' </summary>
     Private Sub TrainTest_KeyDown(ByVal sender As Object, ByVal e As GTA.KeyEventArgs) Handles MyBase.KeyDown
         ' Reopened on each key event. A change to the ini file is read at the next key press,
         ' because nothing here keeps the earlier handle.
         Ini = GTA.SettingsFile.Open(GTA.Game.InstallFolder + "\scripts\TestScriptVB.ini")
-        ' Same name, category and default as the read inside the F4 branch, where a second read is
-        ' what the comparison uses.
-        Dim model As String = Ini.GetValueString("BTTF3RR", "MODELS", "turismo")
         ' Reads CurrentVehicle before any in-vehicle test. This line depends on the player being
         ' in a vehicle whenever the field is True.
         If off Then
@@ -35,12 +32,12 @@ Public Class TrainTest
         ' the key is not F4.
         If e.Key = Keys.F4 And Player.Character.isInVehicle() Then
             ' Check if the player has pressed F4 and is in a vehicle.
-            Dim model2 As String = Ini.GetValueString("BTTF3RR", "MODELS", "turismo")
+            Dim model As String = Ini.GetValueString("BTTF3RR", "MODELS", "turismo")
             ' Only the configured model starts the sequence. Any other vehicle, or the player on
             ' foot, leaves the handler without changing engine or speed.
-            If Player.Character.CurrentVehicle.Model = model2 Then
+            If Player.Character.CurrentVehicle.Model = model Then
                 ' Check if the model in the script is in the model in ini file.
-                If model2 Is Nothing Then
+                If model Is Nothing Then
                     Return
                 End If
                 Try
